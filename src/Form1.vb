@@ -27,7 +27,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub ComboBox1_MouseClick(sender As Object, e As MouseEventArgs) Handles ComboBox1.MouseClick
+    Private Sub ComboBox1_MouseClick(sender As Object, e As MouseEventArgs) Handles ComboBox1.MouseClick, ComboBox1.MouseDown
         ' The list is cleared first so repeated clicks do not add duplicate ports, and newly
         ' plugged boards appear.
         ComboBox1.Items.Clear()
