@@ -92,7 +92,7 @@ Public Class Form1
 
         Dim env = Application.StartupPath
 
-        OpenFileDialog1.InitialDirectory = env + ".\Examples"
+        OpenFileDialog1.InitialDirectory = env + "\Examples"
         OpenFileDialog1.ShowDialog()
 
     End Sub
