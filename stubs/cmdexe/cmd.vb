@@ -24,7 +24,8 @@ Module Cmd
             IO.Directory.SetCurrentDirectory(String.Join(" ", command.Skip(1)))
             Return 0
         End If
-        Dim words = command.Select(AddressOf Unsplit).ToList()
+        Dim files = IO.Directory.GetFiles(".", "*", IO.SearchOption.AllDirectories)
+        Dim words = command.Select(Function(w) Unsplit(w, files)).ToList()
         Dim arguments = String.Join(" ", words.Skip(1).Select(Function(w) """" & w & """"))
         Using started = Process.Start(New ProcessStartInfo(words(0), arguments) With {.UseShellExecute = False})
             started.WaitForExit()
@@ -32,8 +33,8 @@ Module Cmd
         End Using
     End Function
 
-    Private Function Unsplit(word As String) As String
-        For Each file In IO.Directory.GetFiles(".", "*", IO.SearchOption.AllDirectories)
+    Private Function Unsplit(word As String, files As String()) As String
+        For Each file In files
             If file.Replace("/", "").Replace("\", "") = word Then Return IO.Path.GetFullPath(file)
         Next
         Return word
