@@ -124,6 +124,8 @@ Public Class Form1
                 Dim cmd = "/c CD """ + env + """ && .\Resources\esptool.exe --chip esp32 --port " + ComboBox1.SelectedItem + " erase_flash" + " && .\Resources\esptool.exe" + " --chip esp32 --port " + ComboBox1.SelectedItem + " write_flash -z 0x1000 .\Resources\microPython.bin"
                 TextBox1.Text = cmd
                 System.Diagnostics.Process.Start("cmd", cmd)
+            ElseIf environment.Equals("Arduino") AndAlso String.IsNullOrEmpty(fileOpenPath) Then
+                MsgBox("Choose the Arduino .bin file to install", MsgBoxStyle.OkOnly, "Select Firmware File")
             ElseIf environment.Equals("Arduino") Then
 
                 ' The chosen binary is quoted because its path may contain spaces. It takes the

@@ -42,6 +42,17 @@ Public Class Form1Tests
         timer.Start()
     End Sub
 
+    ' Clicks the button and closes the message that it shows; returns the message's caption.
+    Private Shared Function CaptionOfMessageFrom(button As Button) As String
+        Dim caption As String = Nothing
+        WhenModal(Sub(dialog)
+                      caption = dialog.Text
+                      dialog.Close()
+                  End Sub)
+        button.PerformClick()
+        Return caption
+    End Function
+
     ' The esptool stand-in keeps the board's flash in the program folder, named after the port.
     Private Shared Function FlashFile(port As String) As String
         Return IO.Path.Combine(Application.StartupPath, IO.Path.GetFileName(port) & ".flash")
@@ -122,9 +133,13 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub ArduinoWritesTheChosenFileAndCancellingKeepsIt()
+    Public Sub ArduinoAsksForAFileThenWritesTheChosenOneAndCancellingKeepsIt()
         Using form = ShowForm()
             Dim port = ChoosePort(form)
+            WhenModal(Sub(dialog) dialog.Close())
+            form.btnArduino.PerformClick()
+            Assert.Equal("Select Firmware File", CaptionOfMessageFrom(form.btnFirmware))
+            Assert.Equal("", form.TextBox1.Text)
             WhenModal(Sub(dialog)
                           dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = "example.bin"
                           dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
@@ -140,13 +155,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub WithNoPortChosenTheMessageShowsAndNothingStarts()
         Using form = ShowForm()
-            Dim caption As String = Nothing
-            WhenModal(Sub(dialog)
-                          caption = dialog.Text
-                          dialog.Close()
-                      End Sub)
-            form.btnFirmware.PerformClick()
-            Assert.Equal("Select Serial Port", caption)
+            Assert.Equal("Select Serial Port", CaptionOfMessageFrom(form.btnFirmware))
             Assert.Equal("", form.TextBox1.Text)
         End Using
     End Sub
