@@ -1,5 +1,5 @@
 ' Stand-in for Windows' cmd.exe, for running the program off Windows (../cmd starts it). It runs a
-' "/c" line: "CD dir", then the commands joined by "&&", stopping at the first that fails, and
+' "/c" line: "CD [/D] dir", then the commands joined by "&&", stopping at the first that fails, and
 ' exits with its code.
 ' Mono hands the line over split by shell rules that drop each backslash outside quotes, so
 ' ".\Resources\esptool.exe" arrives as ".Resourcesesptool.exe". Such a word is mapped back to the
@@ -21,7 +21,7 @@ Module Cmd
 
     Private Function Run(command As List(Of String)) As Integer
         If command(0).Equals("CD", StringComparison.OrdinalIgnoreCase) Then
-            IO.Directory.SetCurrentDirectory(String.Join(" ", command.Skip(1)))
+            IO.Directory.SetCurrentDirectory(String.Join(" ", command.Skip(1).Where(Function(w) Not w.Equals("/D", StringComparison.OrdinalIgnoreCase))))
             Return 0
         End If
         Dim files = IO.Directory.GetFiles(".", "*", IO.SearchOption.AllDirectories)
