@@ -49,7 +49,7 @@ Public Class Form1
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
 
-        System.Diagnostics.Process.Start(".\Resources\CH34x_Install_Windows_v3_4.EXE", "")
+        System.Diagnostics.Process.Start(Application.StartupPath + "\Resources\CH34x_Install_Windows_v3_4.EXE", "")
 
     End Sub
 
