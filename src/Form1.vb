@@ -56,7 +56,7 @@ Public Class Form1
     Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
 
     End Sub
-    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles btnScratch.Click
+    Private Sub btnScratch_Click(sender As Object, e As EventArgs) Handles btnScratch.Click
 
         ' The panel sits behind the buttons and about 11 px left of the chosen one, so it shows as
         ' a frame around it.
@@ -97,7 +97,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles btnFirmware.Click
+    Private Sub btnFirmware_Click(sender As Object, e As EventArgs) Handles btnFirmware.Click
         Dim env = Application.StartupPath
         If String.IsNullOrEmpty(ComboBox1.SelectedItem) Then
             MsgBox("Plug norvania to the Computer. If serial port is not availble install drivers and try again", MsgBoxStyle.OkOnly, "Select Serial Port")
