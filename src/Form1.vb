@@ -90,15 +90,13 @@ Public Class Form1
         environment = "Arduino"
         Panel1.Location = New System.Drawing.Point(322, 29)
 
-        Dim env = Application.StartupPath
-
-        OpenFileDialog1.InitialDirectory = env + "\Examples"
+        OpenFileDialog1.InitialDirectory = Application.StartupPath + "\Examples"
         OpenFileDialog1.ShowDialog()
 
     End Sub
 
     Private Sub btnFirmware_Click(sender As Object, e As EventArgs) Handles btnFirmware.Click
-        Dim env = Application.StartupPath
+        Dim appFolder = Application.StartupPath
         If String.IsNullOrEmpty(ComboBox1.SelectedItem) Then
             MsgBox("Plug norvania to the Computer. If serial port is not availble install drivers and try again", MsgBoxStyle.OkOnly, "Select Serial Port")
         Else
@@ -108,20 +106,20 @@ Public Class Form1
                 ' paths resolve there. The && chaining runs the write only if the erase succeeded.
                 ' Bootloader goes to 0x1000, partitions to 0x8000, boot_app0 to 0xe000 and the
                 ' application to 0x10000.
-                Dim cmd = "/c CD /D """ + env + """ && .\Resources\esptool.exe --chip esp32 --port " + ComboBox1.SelectedItem + " erase_flash" + " && .\Resources\esptool.exe" + " --chip esp32 --port " + ComboBox1.SelectedItem + " --baud 921600 --before default_reset --after hard_reset write_flash -z --flash_mode dio --flash_freq 40m --flash_size detect 0xe000 .\Resources\boot_app0.bin 0x1000 .\Resources\bootloader_dio_40m.bin 0x10000 .\Resources\magicblocks.bin 0x8000 .\Resources\partitions.bin"
+                Dim cmd = "/c CD /D """ + appFolder + """ && .\Resources\esptool.exe --chip esp32 --port " + ComboBox1.SelectedItem + " erase_flash" + " && .\Resources\esptool.exe" + " --chip esp32 --port " + ComboBox1.SelectedItem + " --baud 921600 --before default_reset --after hard_reset write_flash -z --flash_mode dio --flash_freq 40m --flash_size detect 0xe000 .\Resources\boot_app0.bin 0x1000 .\Resources\bootloader_dio_40m.bin 0x10000 .\Resources\magicblocks.bin 0x8000 .\Resources\partitions.bin"
                 TextBox1.Text = cmd
                 ' Start returns at once, so this neither waits for the flash to finish nor reads
                 ' its exit code.
                 System.Diagnostics.Process.Start("cmd", cmd)
 
             ElseIf environment.Equals("MagicCode") Then
-                Dim cmd = "/c CD /D """ + env + """ && .\Resources\esptool.exe --chip esp32 --port " + ComboBox1.SelectedItem + " erase_flash" + " && .\Resources\esptool.exe" + " --chip esp32 --port " + ComboBox1.SelectedItem + " --baud 921600 --before default_reset --after hard_reset write_flash -z --flash_mode dio --flash_freq 40m --flash_size detect 0xe000 .\Resources\boot_app0.bin 0x1000 .\Resources\bootloader_dio_40m.bin 0x10000 .\Resources\magiccode.bin 0x8000 .\Resources\partitions.bin"
+                Dim cmd = "/c CD /D """ + appFolder + """ && .\Resources\esptool.exe --chip esp32 --port " + ComboBox1.SelectedItem + " erase_flash" + " && .\Resources\esptool.exe" + " --chip esp32 --port " + ComboBox1.SelectedItem + " --baud 921600 --before default_reset --after hard_reset write_flash -z --flash_mode dio --flash_freq 40m --flash_size detect 0xe000 .\Resources\boot_app0.bin 0x1000 .\Resources\bootloader_dio_40m.bin 0x10000 .\Resources\magiccode.bin 0x8000 .\Resources\partitions.bin"
                 TextBox1.Text = cmd
                 System.Diagnostics.Process.Start("cmd", cmd)
             ElseIf environment.Equals("MicroPython") Then
                 ' The MicroPython image is a single file at 0x1000, written with esptool's default
                 ' baud and flash settings.
-                Dim cmd = "/c CD /D """ + env + """ && .\Resources\esptool.exe --chip esp32 --port " + ComboBox1.SelectedItem + " erase_flash" + " && .\Resources\esptool.exe" + " --chip esp32 --port " + ComboBox1.SelectedItem + " write_flash -z 0x1000 .\Resources\microPython.bin"
+                Dim cmd = "/c CD /D """ + appFolder + """ && .\Resources\esptool.exe --chip esp32 --port " + ComboBox1.SelectedItem + " erase_flash" + " && .\Resources\esptool.exe" + " --chip esp32 --port " + ComboBox1.SelectedItem + " write_flash -z 0x1000 .\Resources\microPython.bin"
                 TextBox1.Text = cmd
                 System.Diagnostics.Process.Start("cmd", cmd)
             ElseIf environment.Equals("Arduino") AndAlso String.IsNullOrEmpty(fileOpenPath) Then
@@ -130,7 +128,7 @@ Public Class Form1
 
                 ' The chosen binary is quoted because its path may contain spaces. It takes the
                 ' application slot at 0x10000.
-                Dim cmd = "/c CD /D """ + env + """ && .\Resources\esptool.exe --chip esp32 --port " + ComboBox1.SelectedItem + " erase_flash" + " && .\Resources\esptool.exe" + " --chip esp32 --port " + ComboBox1.SelectedItem + " --baud 921600 --before default_reset --after hard_reset write_flash -z --flash_mode dio --flash_freq 40m --flash_size detect 0xe000 .\Resources\boot_app0.bin 0x1000 .\Resources\bootloader_dio_40m.bin 0x10000 """ + fileOpenPath + """ 0x8000 .\Resources\partitions.bin"
+                Dim cmd = "/c CD /D """ + appFolder + """ && .\Resources\esptool.exe --chip esp32 --port " + ComboBox1.SelectedItem + " erase_flash" + " && .\Resources\esptool.exe" + " --chip esp32 --port " + ComboBox1.SelectedItem + " --baud 921600 --before default_reset --after hard_reset write_flash -z --flash_mode dio --flash_freq 40m --flash_size detect 0xe000 .\Resources\boot_app0.bin 0x1000 .\Resources\bootloader_dio_40m.bin 0x10000 """ + fileOpenPath + """ 0x8000 .\Resources\partitions.bin"
                 TextBox1.Text = cmd
 
                 System.Diagnostics.Process.Start("cmd", cmd)
